@@ -1,0 +1,24 @@
+Public Class frmInfo
+
+    Private Sub lblOK_Click(sender As Object, e As EventArgs) Handles lblOK.Click
+        Try
+            Me.Close()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub frmInfo_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ' Overwrites the designer's "Versione: 1.0" placeholder; only the word is translated, the
+        ' number is fixed here.
+        lblVersione.Text = getLangStr(Lingua, lang_id.versione) & ": 1.35"
+    End Sub
+
+    Private Sub frmInfo_Closing(sender As Object, e As ComponentModel.CancelEventArgs) Handles Me.Closing
+        Try
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+End Class
