@@ -66,6 +66,10 @@ Module Language
         ''' The highest message number that any block answers.
         ''' </summary>
         MsgDownload = 58
+        ''' <summary>
+        ''' The "Version" text that frmInfo shows.
+        ''' </summary>
+        versione = 42
 
     End Enum
 

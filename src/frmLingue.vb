@@ -57,7 +57,7 @@ Public Class frmLingue
             If optRumeno.Checked Then My.Settings.LinguaSW = 7
             If optTurco.Checked Then My.Settings.LinguaSW = 8
             My.Settings.Save()
-            Dim myIniFile As New FileIni(appPath & "\Setup_1.35.ini")
+            Dim myIniFile As New FileIni(appPath & "\Setup.ini")
             myIniFile.Carica()
             ' The user settings are saved before the INI write, so an INI failure still leaves the
             ' new code in the settings.
