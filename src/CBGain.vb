@@ -7,6 +7,7 @@ Public Class CBGain
             Return Valore
         End Get
         Set(ByVal value As Byte)
+            Valore = value
             lblInfo.Text = value
             lblValore.Text = value
             ' Each step is Passo pixels wide, so value 10 puts the bar end and the knob at 66.

@@ -10,6 +10,7 @@ Public Class Coda
             Return Valore
         End Get
         Set(value As Byte)
+            Valore = value
             lblInfo.Text = value
             lblValore.Text = value
             ' Bar width and knob position scale with the value, e.g. 8 * 6.25 = 50 pixels.

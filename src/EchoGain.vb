@@ -7,6 +7,7 @@ Public Class EchoGain
             Return Valore
         End Get
         Set(ByVal value As Byte)
+            Valore = value
             Me.lblInfo.Text = value
             Me.lblValore.Text = value
             ' Each level is Passo pixels, so 10 puts the knob at x = 100, the mouse clamp's right

@@ -68,11 +68,10 @@ Public Class Rumore
             lblInfo.Visible = True
             Dim Val As Integer, x As Integer
             x = e.X
-            ' The clamp keeps the dot on the bar. Values of x from 10 to 16 give step 0, which no
-            ' Case matches, so the labels keep their previous text.
+            ' The clamp keeps the dot on the bar. Values of x from 10 to 16 count as step 1.
             If x < 10 Then x = 10
             If x > 100 Then x = 100
-            Val = Int(x / Passo)
+            Val = Math.Max(1, Int(x / Passo))
             Cerchio.Location = New Point(x, 15)
             lblInfo.Location = New Point(x, 0)
             Valore = Val
@@ -106,7 +105,7 @@ Public Class Rumore
             If x < 10 Then x = 10
             If x > 100 Then x = 100
             ' This is the same mapping as the drag handler, so change both together.
-            Val = Int(x / Passo)
+            Val = Math.Max(1, Int(x / Passo))
             Cerchio.Location = New Point(x, 15)
             lblInfo.Location = New Point(x, 0)
             Valore = Val

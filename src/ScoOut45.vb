@@ -16,6 +16,7 @@ Public Class ScoOut45
             Return Valore
         End Get
         Set(ByVal value As Byte)
+            Valore = value
             ' The Double product is converted to whole pixels, so step 3 gives 49.8 and is drawn
             ' as 50.
             LineaPiena.Width = value * Passo
@@ -79,7 +80,7 @@ Public Class ScoOut45
             End If
             ' Int rounds down, so the step changes only once the pointer passes a whole multiple
             ' of 16.6.
-            risp = Int(pos / Passo)
+            risp = Math.Min(5, Int(pos / Passo))
             Cerchio.Location = New Point(pos, 15)
             Me.lblInfo.Location = New Point(pos, 0)
             Valore = risp
@@ -118,7 +119,7 @@ Public Class ScoOut45
             If pos < 10 Then : pos = 10
             ElseIf pos > 100 Then : pos = 100
             End If
-            risp = Int(pos / Passo)
+            risp = Math.Min(5, Int(pos / Passo))
             Cerchio.Location = New Point(pos, 15)
             Me.lblInfo.Location = New Point(pos, 0)
             Valore = risp

@@ -165,7 +165,7 @@ Public Class SlideEQ
             ' Int takes the floor of the pixel position over 8.5. For example x = 80 gives 9.41,
             ' so 9, which is 0dB, and x = 136 gives 16, which is +14dB. Index n from the left maps
             ' to the gain -18 + 2n dB.
-            Posizione = Int(dValore / Passo)
+            Posizione = Math.Min(16, Math.Max(1, Int(dValore / Passo)))
             ' The knob first follows the pointer freely. The cases below that set Cerchio.Location
             ' again must stay after this line, or the snap to the ends and the centre would be
             ' overwritten.
@@ -265,7 +265,7 @@ Public Class SlideEQ
             If dValore > 150 Then
                 dValore = 150
             End If
-            Posizione = Int(dValore / Passo)
+            Posizione = Math.Min(16, Math.Max(1, Int(dValore / Passo)))
             Cerchio.Location = New Point(dValore, PosY_Cerchio)
             lblInfo.Location = New Point(dValore, 0)
             Debug.Print(dValore & " " & Posizione)

@@ -1,0 +1,51 @@
+Imports DualUpdater
+
+''' <summary>
+''' The rules the main window's jobs rest on: message lookup, the language setting, the key list
+''' and the INI file.
+''' </summary>
+Public Class RulesTests
+    <Fact>
+    Public Sub GetLangStrAnswersNamedAndBareNumbersAndBreaksLines()
+        Assert.Equal("Waiting for device... ", getLangStr(Language.Language_t.EN, LanguageString_t.WaitForDevice))
+        Assert.Equal("LINGUA", getLangStr(Language.Language_t.IT, 29))
+        Assert.Equal("The Firmware is the same than that in the device!" & vbCrLf & "Continue anyway?", getLangStr(Language.Language_t.EN, LanguageString_t.FwEqual))
+        Assert.Equal("El firmware seleccionado es el mismo que el presente en el dispositivo." & vbCrLf & "¿Continuar de todas formas?", getLangStr(Language.Language_t.SP, LanguageString_t.FwEqual))
+        Assert.Equal("", getLangStr(Language.Language_t.EN, 999))
+        Assert.Equal("", getLangStr(CType(9, Language.Language_t), 27))
+    End Sub
+
+    <Fact>
+    Public Sub SetLinguaFallsBackToEnglish()
+        Dim saved = Global.DualUpdater.My.Settings.LinguaSW
+        Global.DualUpdater.My.Settings.LinguaSW = "8"
+        Assert.Equal(Language.Language_t.TR, setLingua())
+        Global.DualUpdater.My.Settings.LinguaSW = "9"
+        Assert.Equal(Language.Language_t.EN, setLingua())
+        Global.DualUpdater.My.Settings.LinguaSW = saved
+    End Sub
+
+    <Fact>
+    Public Sub CaricaListaSecKeyFillsEverySlot()
+        CaricaListaSecKey()
+        Assert.Equal(2258, Lista_SecKey.Length)
+        Assert.All(Lista_SecKey, Sub(k) Assert.Equal(16, k.Length))
+    End Sub
+
+    <Fact>
+    Public Sub FileIniKeepsSectionsAndValuesAcrossSalvaAndCarica()
+        Dim path = IO.Path.GetTempFileName()
+        File.WriteAllLines(path, {"[Generale]", "LinguaSW=0", "DataAvvio=", "[Altro]", "Chiave = a=b"})
+        Dim ini As New FileIni(path)
+        ini.Carica()
+        ini.GetSezioneByNome("Generale").GetParametroByNome("LinguaSW").Valore = "3"
+        ini.Salva()
+        Dim riletto As New FileIni(path)
+        riletto.Carica()
+        Assert.Equal("3", riletto.GetSezioneByNome("Generale").GetParametroByNome("LinguaSW").Valore)
+        Assert.Equal("", riletto.GetSezioneByNome("Generale").GetParametroByNome("DataAvvio").Valore)
+        Assert.Equal("a=b", riletto.GetSezioneByNome("Altro").GetParametroByNome("Chiave").Valore)
+        Assert.Null(riletto.GetSezioneByNome("Manca"))
+        File.Delete(path)
+    End Sub
+End Class
