@@ -12,6 +12,6 @@ dotnet build src/DualUpdater.vbproj -nologo -v q
 dotnet build stubs/VendorServer -nologo -v q
 mono stubs/VendorServer/bin/Debug/net48/VendorServer.exe "$PORT" "$@" &
 server=$!
-trap 'kill $server' EXIT
+trap 'kill $server 2>/dev/null' EXIT
 cd src/bin/Debug/net48
 MONO_IOMAP=all http_proxy=http://127.0.0.1:$PORT mono DualUpdater.exe

@@ -1075,7 +1075,7 @@ Public Class frmDebug
                     End If
 
                     TextInfo = ""
-                    For I = 0 To len
+                    For I = 0 To len - 1
                         TextInfo = TextInfo & KeyVal(I).ToString("X4") & " "
                     Next
                     lblVerFW.Text = "Ver FW: " & CType(KeyVal(3), UInteger)
@@ -1120,7 +1120,7 @@ Public Class frmDebug
                     End If
 
                     TextInfo = ""
-                    For I = 0 To len
+                    For I = 0 To len - 1
                         TextInfo = TextInfo & KeyVal(I).ToString("X4") & " "
                     Next
                     If Microsoft.VisualBasic.Left(KeyVal(7).ToString("X4"), 2) = "01" Then
@@ -1159,7 +1159,7 @@ Public Class frmDebug
 
                     If intero <> 1 Then
                         TextInfo = ""
-                        For I = 0 To len
+                        For I = 0 To len - 1
                             TextInfo = TextInfo & KeyVal(I).ToString("X4") & " "
                         Next
                         If Microsoft.VisualBasic.Left(KeyVal(7).ToString("X4"), 2) = "01" Then

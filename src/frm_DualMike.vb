@@ -18,6 +18,10 @@ Public Class frm_DualMike
         lblExit.Text = getLangStr(Lingua, 31)
     End Sub
 
+    Private Sub lblDevice_Click(sender As Object, e As EventArgs) Handles lblDevice.Click
+        frmDebug.ShowDialog()
+    End Sub
+
     Private Sub lblLingua_Click(sender As Object, e As EventArgs) Handles lblLingua.Click
         frmLingue.ShowDialog()
     End Sub
