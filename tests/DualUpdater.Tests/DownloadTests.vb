@@ -8,30 +8,13 @@ Imports Code = DualUpdater.frmDebug.checkDfuFileReturnCode
 ''' with appPath and tempDir in a folder of their own.
 ''' </summary>
 Public Class DownloadTests
-    Implements IDisposable
+    Inherits OwnFolderTest
 
-    Private ReadOnly savedAppPath As String = appPath
-    Private ReadOnly savedTempDir As String = tempDir
-    Private ReadOnly savedRunPath As String = runPath
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "DualUpdater.DownloadTests")
     Private ReadOnly frm As frmDebug
 
     Public Sub New()
-        If Directory.Exists(dir) Then Directory.Delete(dir, True)
-        ' The test host runs a shadow copy; the program's folder, with CSR\, is where it was built.
-        runPath = Path.GetDirectoryName(New Uri(GetType(frmDebug).Assembly.CodeBase).LocalPath)
-        appPath = dir & "\app"
-        tempDir = appPath & "\temp"
-        Directory.CreateDirectory(appPath)
-        File.Copy(runPath & "\Setup.ini", appPath & "\Setup.ini")
+        SeedAsTheMainWindowDoes()
         frm = New frmDebug()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        frm.Close()
-        appPath = savedAppPath
-        tempDir = savedTempDir
-        runPath = savedRunPath
     End Sub
 
     ''' <summary>Writes dir\name: a .zip holding the named entries, or else a file of its own.</summary>

@@ -8,25 +8,17 @@ Imports DualUpdater
 ''' Read FTRIM is not tried here: its answer is a modal message box.
 ''' </summary>
 Public Class FrmDebugTests
-    Implements IDisposable
+    Inherits OwnFolderTest
 
-    Private ReadOnly savedAppPath As String = appPath
     Private ReadOnly frm As frmDebug
 
     Public Sub New()
-        appPath = Path.Combine(Path.GetTempPath(), "DualUpdater.FrmDebugTests")
         Directory.CreateDirectory(appPath)
-        File.WriteAllText(appPath & "\Setup.ini", File.ReadAllText(Path.Combine(Path.GetDirectoryName(New Uri(GetType(frmDebug).Assembly.CodeBase).LocalPath), "Setup.ini")).Replace("VersioneFW=", "VersioneFW=1.1.2"))
-        File.Delete(appPath & "\log.txt")
+        File.WriteAllText(appPath & "\Setup.ini", File.ReadAllText(runPath & "\Setup.ini").Replace("VersioneFW=", "VersioneFW=1.1.2"))
         frm = New frmDebug()
         frm.Show()
         Press(frm.Button14)
         Press(frm.Button3)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        frm.Close()
-        appPath = savedAppPath
     End Sub
 
     ''' <summary>Clicks b and gives what the job added to the log box.</summary>

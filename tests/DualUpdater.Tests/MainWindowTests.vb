@@ -8,6 +8,8 @@ Imports DualUpdater
 ''' Issue 2's jobs through the program's own forms: the main window, LANGUAGE, INFO and EXIT.
 ''' </summary>
 Public Class MainWindowTests
+    Inherits OwnFolderTest
+
     Friend Shared Sub Click(target As Object, handler As String)
         target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {target, EventArgs.Empty})
     End Sub
@@ -16,14 +18,16 @@ Public Class MainWindowTests
         Return File.ReadAllLines(appPath & "\Setup.ini").Single(Function(l) l.StartsWith("LinguaSW="))
     End Function
 
+    ' The first start: appPath has no Setup.ini until Load copies the shipped one there.
     <Fact>
     Public Sub MainWindowShowsItsLabelsInTheStoredLanguage()
         Global.DualUpdater.My.Settings.LinguaSW = "0"
+        Assert.False(File.Exists(appPath & "\Setup.ini"))
         Using main As New frm_DualMike
             main.Show()
             Assert.Equal({"DEVICE", "LANGUAGE", "INFO", "EXIT"}, {main.lblDevice.Text, main.lblLingua.Text, main.lblInfo.Text, main.lblExit.Text})
             Assert.True(Directory.Exists(tempDir))
-            Assert.True(File.Exists(appPath & "\Setup.ini"))
+            Assert.Equal("LinguaSW=0", StoredLanguage())
         End Using
     End Sub
 
@@ -43,8 +47,6 @@ Public Class MainWindowTests
         Assert.Equal("1", Global.DualUpdater.My.Settings.LinguaSW)
         Assert.Equal("LinguaSW=1", StoredLanguage())
         Assert.Equal({"DISPOSITIVO", "LINGUA", "INFO", "EXIT"}, {main.lblDevice.Text, main.lblLingua.Text, main.lblInfo.Text, main.lblExit.Text})
-        main.Close()
-        Global.DualUpdater.My.Settings.LinguaSW = "0"
     End Sub
 
     <Theory>
@@ -57,7 +59,6 @@ Public Class MainWindowTests
         Assert.Equal(expected, info.lblVersione.Text)
         Click(info, "lblOK_Click")
         Assert.True(info.IsDisposed)
-        Lingua = Language.Language_t.EN
     End Sub
 
     <Fact>

@@ -5,6 +5,8 @@ Imports DualUpdater
 ''' and the INI file.
 ''' </summary>
 Public Class RulesTests
+    Inherits OwnFolderTest
+
     <Fact>
     Public Sub GetLangStrAnswersNamedAndBareNumbersAndBreaksLines()
         Assert.Equal("Waiting for device... ", getLangStr(Language.Language_t.EN, LanguageString_t.WaitForDevice))
@@ -17,12 +19,10 @@ Public Class RulesTests
 
     <Fact>
     Public Sub SetLinguaFallsBackToEnglish()
-        Dim saved = Global.DualUpdater.My.Settings.LinguaSW
         Global.DualUpdater.My.Settings.LinguaSW = "8"
         Assert.Equal(Language.Language_t.TR, setLingua())
         Global.DualUpdater.My.Settings.LinguaSW = "9"
         Assert.Equal(Language.Language_t.EN, setLingua())
-        Global.DualUpdater.My.Settings.LinguaSW = saved
     End Sub
 
     <Fact>

@@ -6,6 +6,8 @@ Imports DualUpdater
 ''' them (the program itself has no caller of them).
 ''' </summary>
 Public Class SliderTests
+    Inherits OwnFolderTest
+
     Private Shared Function Hosted(c As Control) As Form
         Dim f As New Form
         f.Controls.Add(c)
@@ -86,6 +88,5 @@ Public Class SliderTests
         End Using
         Assert.Equal(String.Join("|", texts.Select(Function(n) getLangStr(Lingua, n))), shown)
         Assert.Equal(answer, Risp)
-        Lingua = Language.Language_t.EN
     End Sub
 End Class

@@ -7,7 +7,18 @@ Imports DualUpdater
 ''' tests), reached as the http proxy the way the program reaches it with http_proxy.
 ''' </summary>
 Public Class WebServiceTests
-    Private Shared ReadOnly Here As String = Path.GetDirectoryName(New Uri(GetType(WebServiceTests).Assembly.CodeBase).LocalPath)
+    Inherits OwnFolderTest
+
+    Private ReadOnly savedProxy As IWebProxy = WebRequest.DefaultWebProxy
+
+    Public Sub New()
+        SeedAsTheMainWindowDoes()
+    End Sub
+
+    Public Overrides Sub Dispose()
+        WebRequest.DefaultWebProxy = savedProxy
+        MyBase.Dispose()
+    End Sub
 
     Private Shared Function Run(frm As frmDebug, name As String, ParamArray args As Object()) As Object
         Return GetType(frmDebug).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, args)
@@ -28,7 +39,6 @@ Public Class WebServiceTests
 
     <Fact>
     Public Sub SetKeyLogsEachFreshCodeTheServerIssuedAndNullInRedWithoutIt()
-        Directory.CreateDirectory(tempDir)
         Dim p = Server()
         Using frm As New frmDebug
             Try
@@ -51,8 +61,6 @@ Public Class WebServiceTests
 
     <Fact>
     Public Sub UpdateSWDownloadsTheNewerSetupIntoTempDirAndStartsIt()
-        Directory.CreateDirectory(tempDir)
-        File.Delete(tempDir & "\setup-ran.txt")
         Dim p = Server("--offer", "1.40")
         Using frm As New frmDebug
             Try
@@ -68,8 +76,6 @@ Public Class WebServiceTests
                 Threading.Thread.Sleep(100)
             Next
             Assert.True(File.Exists(tempDir & "\setup-ran.txt"))
-            File.Delete(tempDir & "\setup-ran.txt")
-            File.Delete(tempDir & "\DualMikeSetup.exe")
         End Using
     End Sub
 
