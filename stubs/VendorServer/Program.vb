@@ -72,8 +72,10 @@ Module Program
         End If
     End Sub
 
+    ' Mono's client, sent through a proxy, reads Proxy-Connection, not Connection: without it, it
+    ' keeps the closed connection for the next request, which then fails now and then.
     Sub Reply(stream As NetworkStream, status As String, body As Byte())
-        Dim head As Byte() = Encoding.ASCII.GetBytes("HTTP/1.1 " & status & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+        Dim head As Byte() = Encoding.ASCII.GetBytes("HTTP/1.1 " & status & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & "Proxy-Connection: close" & vbCrLf & vbCrLf)
         stream.Write(head, 0, head.Length)
         stream.Write(body, 0, body.Length)
     End Sub
