@@ -39,8 +39,8 @@ Public Class WebServiceTests
 
     <Fact>
     Public Sub SetKeyLogsEachFreshCodeTheServerIssuedAndNullInRedWithoutIt()
-        Dim p = Server()
         Using frm As New frmDebug
+            Dim p = Server()
             Try
                 frm.Show()
                 MainWindowTests.Click(frm, "Button12_Click")
@@ -61,8 +61,8 @@ Public Class WebServiceTests
 
     <Fact>
     Public Sub UpdateSWDownloadsTheNewerSetupIntoTempDirAndStartsIt()
-        Dim p = Server("--offer", "1.40")
         Using frm As New frmDebug
+            Dim p = Server("--offer", "1.40")
             Try
                 Assert.Equal("DualMikeSetup.exe", Run(frm, "getVersioneSW"))
                 Assert.True(Run(frm, "DownloadFile", "DualMikeSetup.exe"))
@@ -83,8 +83,8 @@ Public Class WebServiceTests
     <InlineData("1.13", "OK")>
     <InlineData(Nothing, "")>
     Public Sub UpdateSWGetsOKWhenNotOlderAndNothingWithoutTheServer(offer As String, expected As String)
-        Dim p = Server(If(offer Is Nothing, Nothing, {"--offer", offer}))
         Using frm As New frmDebug
+            Dim p = Server(If(offer Is Nothing, Nothing, {"--offer", offer}))
             Try
                 Assert.Equal(expected, Run(frm, "getVersioneSW"))
             Finally
