@@ -4,11 +4,14 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 bash scripts/setup.sh
 if [ -z "${DISPLAY:-}" ]; then
-  Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+  # Xvfb picks a free display and writes its number once it takes connections; -noreset keeps it
+  # from resetting between clients. The trap waits for it to end.
+  number=$(mktemp)
+  Xvfb -displayfd 3 -noreset -screen 0 1280x1024x24 3>"$number" >/dev/null 2>&1 &
   xvfb=$!
-  trap 'kill $xvfb' EXIT
-  export DISPLAY=:99
-  sleep 2
+  trap 'kill $xvfb; wait $xvfb || true; rm -f "$number"' EXIT
+  for i in $(seq 100); do [ -s "$number" ] && break; sleep 0.1; done
+  export DISPLAY=:$(cat "$number")
 fi
 export MONO_IOMAP=all
 dotnet build examples/SliderHost -nologo -v q
