@@ -126,12 +126,4 @@ Public Class FrmDebugTests
         Assert.Equal(2, frmDebug.queryWMI(objs, "USB\\VID_0A12&PID_0002"))
         Assert.Empty(objs)
     End Sub
-
-    <Fact>
-    Public Sub CalToJdDifferencesAreDaysAcrossMonthAndYearEnds()
-        Assert.Equal(2451545.0, astro.cal_to_jd(1, 1, 2000, 12, 0, 0, 0))
-        Assert.Equal(1.0, astro.cal_to_jd(1, 3, 2021, 0, 0, 0, 0) - astro.cal_to_jd(28, 2, 2021, 0, 0, 0, 0))
-        Assert.Equal(2.0, astro.cal_to_jd(1, 3, 2020, 0, 0, 0, 0) - astro.cal_to_jd(28, 2, 2020, 0, 0, 0, 0))
-        Assert.Equal(1.0, astro.cal_to_jd(1, 1, 2022, 0, 0, 0, 0) - astro.cal_to_jd(31, 12, 2021, 0, 0, 0, 0))
-    End Sub
 End Class

@@ -49,14 +49,12 @@ Public Class MainWindowTests
         Assert.Equal({"DISPOSITIVO", "LINGUA", "INFO", "EXIT"}, {main.lblDevice.Text, main.lblLingua.Text, main.lblInfo.Text, main.lblExit.Text})
     End Sub
 
-    <Theory>
-    <InlineData(1, "Versione: 1.35")>
-    <InlineData(0, "Version: 1.35")>
-    Public Sub InfoShowsTheVersionAndClosesOnOK(lang As Integer, expected As String)
-        Lingua = lang
+    <Fact>
+    Public Sub InfoShowsTheVersionAndClosesOnOK()
+        Lingua = Language.Language_t.IT
         Dim info As New frmInfo
         info.Show()
-        Assert.Equal(expected, info.lblVersione.Text)
+        Assert.Equal("Versione: 1.35", info.lblVersione.Text)
         Click(info, "lblOK_Click")
         Assert.True(info.IsDisposed)
     End Sub

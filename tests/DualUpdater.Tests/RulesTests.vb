@@ -1,8 +1,8 @@
 Imports DualUpdater
 
 ''' <summary>
-''' The rules the main window's jobs rest on: message lookup, the language setting, the key list
-''' and the INI file.
+''' The rules the jobs rest on: message lookup, the language setting, the key list, the INI file
+''' and the Julian days that firmware dates are compared by.
 ''' </summary>
 Public Class RulesTests
     Inherits OwnFolderTest
@@ -47,5 +47,13 @@ Public Class RulesTests
         Assert.Equal("a=b", riletto.GetSezioneByNome("Altro").GetParametroByNome("Chiave").Valore)
         Assert.Null(riletto.GetSezioneByNome("Manca"))
         File.Delete(path)
+    End Sub
+
+    <Fact>
+    Public Sub CalToJdDifferencesAreDaysAcrossMonthAndYearEnds()
+        Assert.Equal(2451545.0, astro.cal_to_jd(1, 1, 2000, 12, 0, 0, 0))
+        Assert.Equal(1.0, astro.cal_to_jd(1, 3, 2021, 0, 0, 0, 0) - astro.cal_to_jd(28, 2, 2021, 0, 0, 0, 0))
+        Assert.Equal(2.0, astro.cal_to_jd(1, 3, 2020, 0, 0, 0, 0) - astro.cal_to_jd(28, 2, 2020, 0, 0, 0, 0))
+        Assert.Equal(1.0, astro.cal_to_jd(1, 1, 2022, 0, 0, 0, 0) - astro.cal_to_jd(31, 12, 2021, 0, 0, 0, 0))
     End Sub
 End Class
