@@ -8,8 +8,8 @@ Public Class CBGain
         End Get
         Set(ByVal value As Byte)
             Valore = value
-            lblInfo.Text = value
-            lblValore.Text = value
+            lblInfo.Text = value - 1
+            lblValore.Text = value - 1
             ' Each step is Passo pixels wide, so value 10 puts the bar end and the knob at 66.
             LineaPiena.Width = value * Passo
             Cerchio.Location = New Point(value * Passo, 15)

@@ -11,8 +11,8 @@ Public Class Coda
         End Get
         Set(value As Byte)
             Valore = value
-            lblInfo.Text = value
-            lblValore.Text = value
+            lblInfo.Text = value - 1
+            lblValore.Text = value - 1
             ' Bar width and knob position scale with the value, e.g. 8 * 6.25 = 50 pixels.
             LineaPiena.Width = value * Passo
             Cerchio.Location = New Point(value * Passo, 15)

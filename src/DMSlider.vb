@@ -26,6 +26,7 @@ Public Class DMSlider
             If trovato Then
                 UpdatePasso()
                 Me.lblValore.Text = ValueText
+                Me.lblInfo.Text = ValueText
                 ' Width takes Value * _Passo rounded to Integer, e.g. 7 * 1.5 = 10.5 becomes 10.
                 Me.LineaPiena.Width = Me.Value * _Passo
                 Me.Cerchio.Location = New Point(Me.Value * _Passo, Me.Cerchio.Location.Y)
@@ -157,12 +158,13 @@ Public Class DMSlider
         _Passo = Me.Linea.Width / (Me.Steps.Count - 1)
     End Sub
     Private Sub DMSlider_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Steps added before Load stay at the front and the 101 default steps 0 to 100 are
-        ' appended after them.
+        ' The 101 default steps 0 to 100 are added only when no steps were added before Load.
         Me.Value = 0
-        For i = 0 To 100
-            Steps.Add(New SingleStep(i))
-        Next
+        If Steps.Count = 0 Then
+            For i = 0 To 100
+                Steps.Add(New SingleStep(i))
+            Next
+        End If
         UpdatePasso()
         Me.Cerchio.Location = New Point(0, Me.Cerchio.Location.Y)
         Me.lblValore.Text = ValueText
@@ -204,7 +206,7 @@ Public Class DMSlider
             ' ValueOnTheLine equals its position in Steps.
             Me.Value = elemento
             LineaPiena.Width = posizione
-            ' ValueText throws when no step matches Value; here the old text is kept and the drag
+            ' ValueText throws when no step matches Value; here the old texts are kept and the drag
             ' goes on.
             Try
                 Me.lblValore.Text = ValueText
@@ -212,7 +214,10 @@ Public Class DMSlider
             End Try
             If _lblInfoVisible Then
                 Me.lblInfo.Location = New Point(posizione, lblInfo.Location.Y)
-                lblInfo.Text = Me.ValueText
+                Try
+                    lblInfo.Text = Me.ValueText
+                Catch ex As Exception
+                End Try
             End If
         End If
     End Sub

@@ -8,8 +8,8 @@ Public Class EchoGain
         End Get
         Set(ByVal value As Byte)
             Valore = value
-            Me.lblInfo.Text = value
-            Me.lblValore.Text = value
+            Me.lblInfo.Text = value - 1
+            Me.lblValore.Text = value - 1
             ' Each level is Passo pixels, so 10 puts the knob at x = 100, the mouse clamp's right
             ' end.
             Me.LineaPiena.Width = value * Passo

@@ -489,7 +489,7 @@ Module Language
                     Case 56
                         stringa = "Warnung! Am Ende des Updates müssen Sie die Bluetooth-Kopplung mit dem Smartphone wiederholen."
                     Case 57
-                        stringa = "Não será mais possível restaurar o DualMike para a versão anterior."
+                        stringa = "Es wird nicht mehr möglich sein, den DualMike auf die vorherige Version zurückzusetzen."
                     Case LanguageString_t.MsgDownload
                         stringa = "Achtung! Trennen Sie die Verbindung nicht, bis der Vorgang abgeschlossen ist."
 

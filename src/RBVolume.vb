@@ -108,7 +108,7 @@ Public Class RBVolume
         If e.Location.X > 35 And e.Location.X < 85 Then
             Cerchio.Location = New Point(55, 18)
             Valore = 2
-            LineaPiena.Width = 50
+            LineaPiena.Width = 55
             lblInfoVol.Text = "Mid"
             lblVol.Text = "Mid"
         Else

@@ -24,8 +24,8 @@ Public Class SlideEQ
         lblInfo.Visible = False
         lblInfo.Text = "0dB"
         LineaPiena.Width = 75
-        Cerchio.Location = New Point(55, PosY_Cerchio)
-        lblInfo.Location = New Point(55, 0)
+        Cerchio.Location = New Point(80, PosY_Cerchio)
+        lblInfo.Location = New Point(80, 0)
 
         lblInfo.MinimumSize = New Point(40, 10)
         lblInfo.MaximumSize = New Point(40, 10)

@@ -212,9 +212,11 @@ Public Class frmDebug
                 count = count + 1
             Next
 
-            If (count = 1) Then
+            If (retvalue = -1) Then
+                ' The error flag stays; no device gives 0.
+            ElseIf (count = 1) Then
                 retvalue = 1
-            Else
+            ElseIf (count > 1) Then
                 retvalue = 2
             End If
         Catch ex As ManagementException
@@ -435,19 +437,6 @@ Public Class frmDebug
     Private Sub SalvaFileINI()
         Dim iniFile As New FileIni(appPath & "\Setup.ini")
         iniFile.Carica()
-        My.Settings.DataAvvio = iniFile.GetSezioneByNome("Generale").GetParametroByNome("DataAvvio").Valore
-        My.Settings.LinguaSW = iniFile.GetSezioneByNome("Generale").GetParametroByNome("LinguaSW").Valore
-        My.Settings.VersioneSW = iniFile.GetSezioneByNome("Generale").GetParametroByNome("VersioneSW").Valore
-        My.Settings.VersioneFW = iniFile.GetSezioneByNome("Generale").GetParametroByNome("VersioneFW").Valore
-        My.Settings.VersioneHW = iniFile.GetSezioneByNome("Generale").GetParametroByNome("VersioneHW").Valore
-        My.Settings.LastDualMikeUpdateFile = iniFile.GetSezioneByNome("Generale").GetParametroByNome("LastDualMikeUpdateFile").Valore
-        My.Settings.PSKEY_addr = iniFile.GetSezioneByNome("Generale").GetParametroByNome("PSKEY_addr").Valore
-        My.Settings.PSKEY_USR1 = iniFile.GetSezioneByNome("Generale").GetParametroByNome("PSKEY_USR1").Valore
-        My.Settings.PSKEY_USR2 = iniFile.GetSezioneByNome("Generale").GetParametroByNome("PSKEY_USR2").Valore
-        My.Settings.PSKEY_OFFSET = iniFile.GetSezioneByNome("Generale").GetParametroByNome("PSKEY_OFFSET").Valore
-
-        My.Settings.Update_Chk = iniFile.GetSezioneByNome("Generale").GetParametroByNome("Update_Chk").Valore
-
         iniFile.GetSezioneByNome("Generale").GetParametroByNome("DataAvvio").Valore = My.Settings.DataAvvio
         iniFile.GetSezioneByNome("Generale").GetParametroByNome("LinguaSW").Valore = My.Settings.LinguaSW
         iniFile.GetSezioneByNome("Generale").GetParametroByNome("VersioneSW").Valore = My.Settings.VersioneSW
@@ -976,6 +965,9 @@ Public Class frmDebug
                     If testEngineUsbConnect(portName, myTestEngineHandle) Then
                         If getReadAddr(myTestEngineHandle, PSKey_lap, PSKey_uap, PSKey_nap) Then
                             isConnected = True
+                        ElseIf count < 2 Then
+                            ' The next try opens a new connection; the last try's is closed after the loop.
+                            testEngineUsbClose(myTestEngineHandle)
                         End If
                     End If
                 End If
@@ -1157,7 +1149,7 @@ Public Class frmDebug
                 If testEngineUsbConnect(Portname, myTestEngineHandle) Then
                     intero = TestEngine.psReadUsrValue(myTestEngineHandle, 2, KeyVal.Count, len, KeyVal)
 
-                    If intero <> 1 Then
+                    If intero = 1 Then
                         TextInfo = ""
                         For I = 0 To len - 1
                             TextInfo = TextInfo & KeyVal(I).ToString("X4") & " "
@@ -1168,12 +1160,12 @@ Public Class frmDebug
                             lblModel.Text = "Model: NO Wireless"
                         End If
                         addLog(TextInfo, True)
-                    End If
-                    KeyVal(0) = 12
-                    If (TestEngine.psWriteUsrValue(myTestEngineHandle, 2, len, KeyVal)) Then
-                        addLog("WRITE OK.", True, MyLogClass.logType.DEBUG)
-                    Else
-                        addLog("WRITE NON OK.", True, MyLogClass.logType.ERROR)
+                        KeyVal(0) = 12
+                        If (TestEngine.psWriteUsrValue(myTestEngineHandle, 2, len, KeyVal)) Then
+                            addLog("WRITE OK.", True, MyLogClass.logType.DEBUG)
+                        Else
+                            addLog("WRITE NON OK.", True, MyLogClass.logType.ERROR)
+                        End If
                     End If
                 End If
             End If
@@ -1558,7 +1550,7 @@ Public Class frmDebug
                 Else
                     MsgBox(ftrim_offset)
                 End If
-
+                testEngineUsbClose(myTestEngineHandle)
             End If
         End If
     End Sub
@@ -1572,6 +1564,7 @@ Public Class frmDebug
                 Else
                     addLog("Factory Restore Error", True, MyLogClass.logType.ERROR)
                 End If
+                testEngineUsbClose(myTestEngineHandle)
             End If
         End If
 
@@ -1629,6 +1622,8 @@ Public Class frmDebug
             MsgBox("Problemi di connessione a internet")
             Exit Sub
         End If
+        ' Only the file name of the server's answer is used, so the setup is saved and run in tempDir.
+        sFile = IO.Path.GetFileName(sFile.Replace("\"c, "/"c))
         SvuotaDir(tempDir)
         If My.Computer.FileSystem.FileExists("C:\Program Files (x86)\DualMileUpdater\unins000.exe") Then UnistallOldVer()
         MsgBox("Scarico il file " & sFile)

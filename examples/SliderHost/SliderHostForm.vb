@@ -38,23 +38,17 @@ Public Class SliderHostForm
                                                          End Sub)
         Next
         Controls.AddRange(New Control() {lblRead, lblRisp})
+        ' DMSlider's mouse handler takes the step's index as ValueOnTheLine, so the host's own steps,
+        ' added before Load in place of the 101 default ones, are numbered 0, 1, 2...
+        For i As Integer = 0 To 10
+            dm.Steps.Add(New DMSlider.SingleStep(i, i * 10 & "%", i * 10))
+        Next
     End Sub
 
     Private Sub AddButton(text As String, x As Integer, y As Integer, click As Action)
         Dim b As New Button With {.Text = text, .Location = New Point(x, y), .Width = 85}
         AddHandler b.Click, Sub() click()
         Controls.Add(b)
-    End Sub
-
-    ' DMSlider's Load appends 101 default steps 0..100 to Steps, and its mouse handler takes the
-    ' step's index as ValueOnTheLine: so the host puts its own steps, numbered 0, 1, 2..., after Load.
-    Protected Overrides Sub OnShown(e As EventArgs)
-        dm.Steps.Clear()
-        For i As Integer = 0 To 10
-            dm.Steps.Add(New DMSlider.SingleStep(i, i * 10 & "%", i * 10))
-        Next
-        dm.Selezione = 0
-        MyBase.OnShown(e)
     End Sub
 
     Private Sub SetAll()

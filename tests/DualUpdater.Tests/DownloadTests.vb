@@ -52,6 +52,7 @@ Public Class DownloadTests
         Dim log = File.ReadAllText(appPath & "\log.txt")
         Assert.Contains("Launch: " & runPath & "\CSR\DFUUpdateConsole.exe --dwFile """ & Path.Combine(tempDir, "20210517.flashDfu") & """ --logFile", log)
         Assert.Contains("exitCode 0", log)
+        Assert.Contains("LastDualMikeUpdateFile=" & Path.Combine(dir, "20210517.dfudualmike"), File.ReadAllLines(appPath & "\Setup.ini"))
     End Sub
 
     <Fact>

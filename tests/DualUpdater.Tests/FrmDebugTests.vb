@@ -56,7 +56,9 @@ Public Class FrmDebugTests
         Assert.Equal({"Ver FW: 112", "Ver HW: 1.0"}, {frm.lblVerFW.Text, frm.lblVerHW.Text})
         Assert.Contains("0000 003C 0002 0000 090E 0A09 0101 0100 0010 1001 ", Press(frm.Button6))
         Assert.Equal("Model: Wireless", frm.lblModel.Text)
-        Assert.Contains("WRITE OK.", Press(frm.Button7))
+        Dim ring = Press(frm.Button7)
+        Assert.Contains("0000 003C 0002 0000 090E 0A09 0101 0100 0010 1001 ", ring)
+        Assert.Contains("WRITE OK.", ring)
         Assert.Contains("000C 003C 0002 0000 090E 0A09 0101 0100 0010 1001 ", Press(frm.Button6))
     End Sub
 
@@ -123,7 +125,7 @@ Public Class FrmDebugTests
         Dim objs As List(Of ManagementObject) = Nothing
         Assert.Equal(1, frmDebug.queryWMI(objs, "USB\\VID_0A12&PID_0001"))
         Assert.StartsWith("USB\VID_0A12&PID_0001\", objs(0)("DeviceID").ToString())
-        Assert.Equal(2, frmDebug.queryWMI(objs, "USB\\VID_0A12&PID_0002"))
+        Assert.Equal(0, frmDebug.queryWMI(objs, "USB\\VID_0A12&PID_0002"))
         Assert.Empty(objs)
     End Sub
 End Class

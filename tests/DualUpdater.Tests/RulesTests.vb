@@ -11,6 +11,7 @@ Public Class RulesTests
     Public Sub GetLangStrAnswersNamedAndBareNumbersAndBreaksLines()
         Assert.Equal("Waiting for device... ", getLangStr(Language.Language_t.EN, LanguageString_t.WaitForDevice))
         Assert.Equal("LINGUA", getLangStr(Language.Language_t.IT, 29))
+        Assert.Equal("Es wird nicht mehr möglich sein, den DualMike auf die vorherige Version zurückzusetzen.", getLangStr(Language.Language_t.DE, 57))
         Assert.Equal("The Firmware is the same than that in the device!" & vbCrLf & "Continue anyway?", getLangStr(Language.Language_t.EN, LanguageString_t.FwEqual))
         Assert.Equal("El firmware seleccionado es el mismo que el presente en el dispositivo." & vbCrLf & "¿Continuar de todas formas?", getLangStr(Language.Language_t.SP, LanguageString_t.FwEqual))
         Assert.Equal("", getLangStr(Language.Language_t.EN, 999))

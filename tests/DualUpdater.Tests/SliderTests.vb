@@ -47,7 +47,8 @@ Public Class SliderTests
         End Using
     End Sub
 
-    ' Job 5: Selezione set from code moves the knob and the bar to x and reads back.
+    ' Job 5: Selezione set from code moves the knob and the bar to x, reads back and shows what a
+    ' click at x shows.
     <Theory>
     <InlineData(GetType(CBGain), 8, 53)>
     <InlineData(GetType(Coda), 8, 50)>
@@ -62,6 +63,33 @@ Public Class SliderTests
         Using f = Hosted(c)
             c.Selezione = value
             Assert.Equal({value, x, x}, {CInt(c.Selezione), CInt(Member(c, "Cerchio").Location.X), CInt(Member(c, "LineaPiena").Width)})
+            Dim shown = State(c)
+            Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+            Dim click = If(t.GetMethod("ShapeContainer1_MouseClick", flags), t.GetMethod("ShapeContainer1_MouseMove", flags))
+            click.Invoke(c, {c, New MouseEventArgs(MouseButtons.Left, 1, x, 20, 0)})
+            Assert.Equal(State(c), shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SlideEQStartsWithItsKnobOnZeroDb()
+        Using f = Hosted(New SlideEQ)
+            Assert.Equal("0 0dB 80 75", State(f.Controls(0)))
+        End Using
+    End Sub
+
+    ' Steps a host adds before Load are the only steps; a drag onto one whose line value is not its
+    ' index keeps the texts.
+    <Fact>
+    Public Sub DMSliderDragsOverTheStepsAddedBeforeLoad()
+        Dim c As New DMSlider
+        c.Steps.AddRange({New DMSlider.SingleStep(0, "Off"), New DMSlider.SingleStep(1, "On"), New DMSlider.SingleStep(5, "Max")})
+        Using f = Hosted(c)
+            For Each x In {75, 500}
+                GetType(DMSlider).GetMethod("ShapeContainer1_MouseMove", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {c, New MouseEventArgs(MouseButtons.Left, 1, x, 20, 0)})
+                Assert.Equal({"On", "On"}, c.Controls.OfType(Of Label)().Select(Function(l) l.Text))
+            Next
+            Assert.Equal({3, 2}, {c.Steps.Count, c.Value})
         End Using
     End Sub
 
