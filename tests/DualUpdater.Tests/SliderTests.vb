@@ -67,7 +67,7 @@ Public Class SliderTests
             Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
             Dim click = If(t.GetMethod("ShapeContainer1_MouseClick", flags), t.GetMethod("ShapeContainer1_MouseMove", flags))
             click.Invoke(c, {c, New MouseEventArgs(MouseButtons.Left, 1, x, 20, 0)})
-            Assert.Equal(State(c), shown)
+            Assert.Equal(shown, State(c))
         End Using
     End Sub
 
