@@ -4,7 +4,7 @@ Imports DualUpdater
 Imports Code = DualUpdater.frmDebug.checkDfuFileReturnCode
 
 ''' <summary>
-''' Issue 4: DownLoad FW DFU through the DFUUpdateConsole stand-in, and checkDfuFile's return codes,
+''' DownLoad FW DFU through the DFUUpdateConsole stand-in, and checkDfuFile's return codes,
 ''' with appPath and tempDir in a folder of their own.
 ''' </summary>
 Public Class DownloadTests

@@ -3,7 +3,7 @@ Imports System.Management
 Imports DualUpdater
 
 ''' <summary>
-''' Issue 3's device jobs through frmDebug's own buttons, on the CSR8670 stand-in; each test starts
+''' The device jobs through frmDebug's own buttons, on the CSR8670 stand-in; each test starts
 ''' from the device's factory store (Factory Restore, then close) with appPath in a folder of its own.
 ''' Read FTRIM is not tried here: its answer is a modal message box.
 ''' </summary>

@@ -5,7 +5,7 @@ Imports DualUpdater
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Issue 2's jobs through the program's own forms: the main window, LANGUAGE, INFO and EXIT.
+''' The jobs run through the program's own forms: the main window, LANGUAGE, INFO and EXIT.
 ''' </summary>
 Public Class MainWindowTests
     Inherits OwnFolderTest

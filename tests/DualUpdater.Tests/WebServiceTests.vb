@@ -3,8 +3,8 @@ Imports System.Text.RegularExpressions
 Imports DualUpdater
 
 ''' <summary>
-''' Issue 5's jobs through frmDebug's own code against the vendor-server stand-in (built beside the
-''' tests), reached as the http proxy the way the program reaches it with http_proxy.
+''' The web-service jobs through frmDebug's own code against the vendor-server stand-in (built
+''' beside the tests), reached as the http proxy the way the program reaches it with http_proxy.
 ''' </summary>
 Public Class WebServiceTests
     Inherits OwnFolderTest
