@@ -18,7 +18,7 @@ Public Class CBGain
     End Property
 
 
-    Private Sub Coda_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub CBGain_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Valore 1 matches the "0" shown below, since the labels show Valore minus one.
         Valore = 1
         Cerchio.Location = New Point(0, 15)

@@ -18,7 +18,7 @@ Public Class EchoGain
         End Set
     End Property
 
-    Private Sub Coda_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub EchoGain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Valore 1 with labels "0" matches the lowest position a mouse handler can set.
         Me.Valore = 1
         Me.Cerchio.Location = New Point(0, 15)

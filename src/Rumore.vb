@@ -46,7 +46,7 @@ Public Class Rumore
         End Set
     End Property
 
-    Private Sub Coda_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub Rumore_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         ' Shows the same as step 1, but the hint stays hidden until a drag, click or hover.
         Valore = 1
         Cerchio.Location = New Point(0, 15)

@@ -48,7 +48,7 @@ Public Class ScoOut45
     End Property
 #End Region
 
-    Private Sub Coda_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub ScoOut45_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Start at the +18dB end with the fill empty and the floating label hidden until the knob
         ' is used.
         Valore = 0

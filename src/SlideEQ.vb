@@ -19,7 +19,7 @@ Public Class SlideEQ
     ''' Load runs only when the control is first shown, and it resets Valore to 0. A Selezione set
     ''' by the host before that is lost.
     ''' </summary>
-    Private Sub Coda_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub SlideEQ_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Valore = 0
         lblInfo.Visible = False
         lblInfo.Text = "0dB"
