@@ -329,22 +329,22 @@ Public Class frmDebug
     End Function
     Private Function getBtAddrFromKey(bts As String, ByRef lap As UInteger, ByRef nap As UInteger, ByRef uap As UInteger) As Boolean
         Try
-            Dim obj1 As UInteger
-            Dim obj2 As UInteger
-            Dim obj3 As UInteger
+            Dim lapValue As UInteger
+            Dim uapValue As UInteger
+            Dim napValue As UInteger
             Dim btArray As String() = bts.Split(" "c)
             If btArray.Length <> 4 Then Return False
             For i = 0 To 3
                 If btArray(i).Length <> 4 Then Return False
             Next
-            obj1 = 0
-            obj1 = obj1 Or (Convert.ToInt32(btArray(0).Substring(2, 2), 16) << 24)
-            obj1 = obj1 Or (Convert.ToInt32(btArray(1).Substring(0, 4), 16))
-            obj2 = (Convert.ToInt32(btArray(2).Substring(2, 2), 16))
-            obj3 = (Convert.ToInt32(btArray(3).Substring(2, 2), 16))
-            lap = obj1
-            nap = obj3
-            uap = obj2
+            lapValue = 0
+            lapValue = lapValue Or (Convert.ToInt32(btArray(0).Substring(2, 2), 16) << 24)
+            lapValue = lapValue Or (Convert.ToInt32(btArray(1).Substring(0, 4), 16))
+            uapValue = (Convert.ToInt32(btArray(2).Substring(2, 2), 16))
+            napValue = (Convert.ToInt32(btArray(3).Substring(2, 2), 16))
+            lap = lapValue
+            nap = napValue
+            uap = uapValue
             Return True
         Catch ex As Exception
 
@@ -566,18 +566,18 @@ Public Class frmDebug
                                 Label1.Text = Language.getLangStr(currentLanguage, 12) & vbCrLf & currentProgressValue.ToString & "%"
                             Else
                                 Static p As Integer = 0
-                                Dim text2 As String = ""
+                                Dim dots As String = ""
                                 Dim k As Integer
                                 For k = 0 To p
-                                    text2 &= "."
+                                    dots &= "."
                                 Next
                                 For k = p To 5
-                                    text2 &= " "
+                                    dots &= " "
                                 Next
                                 p += 1
                                 If p = 5 Then p = 0
 
-                                Label1.Text = Language.getLangStr(currentLanguage, 25) & text2
+                                Label1.Text = Language.getLangStr(currentLanguage, 25) & dots
 
                             End If
 
@@ -741,9 +741,9 @@ Public Class frmDebug
                                 ".BTX",
                                 ".ZALDETIAFIRMWARE"
                                 ' da scompattare
-                                Dim zip2 As New Ionic.Zip.ZipFile(filePresenti(0))
-                                zip2.ExtractAll(tempDir)
-                                zip2.Dispose()
+                                Dim zip As New Ionic.Zip.ZipFile(filePresenti(0))
+                                zip.ExtractAll(tempDir)
+                                zip.Dispose()
                                 File.Delete(filePresenti(0))
                             Case ".DFUX1PRO",
                                  ".DFUX1PROMWE",
@@ -904,15 +904,15 @@ Public Class frmDebug
             flashDfuFile = flashDfuFile.Replace(Path.GetExtension(flashDfuFile), ".flashDfu")
             Try
                 Dim BtDateString As String = System.IO.Path.GetFileNameWithoutExtension(flashDfuFile)
-                Dim y As Integer = Convert.ToInt16(BtDateString.Substring(6, 2))
-                Dim m As Integer = Convert.ToInt16(BtDateString.Substring(4, 2))
-                Dim d As Integer = Convert.ToInt16(BtDateString.Substring(0, 4))
-                newFlashDfuFileDate = New Date(d, m, y)
+                Dim day As Integer = Convert.ToInt16(BtDateString.Substring(6, 2))
+                Dim month As Integer = Convert.ToInt16(BtDateString.Substring(4, 2))
+                Dim year As Integer = Convert.ToInt16(BtDateString.Substring(0, 4))
+                newFlashDfuFileDate = New Date(year, month, day)
 
-                Dim dateStr = astro.cal_to_jd(y, m, d, 0, 0, 0, 0)
-                Dim fwDateStr = astro.cal_to_jd(fwDate.Day, fwDate.Month, fwDate.Year, 0, 0, 0, 0)
+                Dim dateJd = astro.cal_to_jd(day, month, year, 0, 0, 0, 0)
+                Dim fwDateJd = astro.cal_to_jd(fwDate.Day, fwDate.Month, fwDate.Year, 0, 0, 0, 0)
 
-                Dim res As Integer = dateStr - fwDateStr
+                Dim res As Integer = dateJd - fwDateJd
 
                 If res > 0 Then
                     retValue = retValue Or checkDfuFileReturnCode.Flash_Dfu
@@ -1052,7 +1052,7 @@ Public Class frmDebug
         Dim len As UInt32
         Dim Portname As String = ""
         Dim TextInfo As String
-        Dim intero As Integer
+        Dim res As Integer
         Dim I As Integer
 
         Try
@@ -1060,9 +1060,9 @@ Public Class frmDebug
 
             If getUsbCsrUutModule(Portname) Then
                 If testEngineUsbConnect(Portname, myTestEngineHandle) Then
-                    intero = TestEngine.psReadUsrValue(myTestEngineHandle, 9, KeyVal.Count, len, KeyVal)
+                    res = TestEngine.psReadUsrValue(myTestEngineHandle, 9, KeyVal.Count, len, KeyVal)
 
-                    If intero <> 1 Then
+                    If res <> 1 Then
                         TestEngine.closeTestEngine(myTestEngineHandle)
                     End If
 
@@ -1097,7 +1097,7 @@ Public Class frmDebug
         Dim len As UInt32
         Dim Portname As String = ""
         Dim TextInfo As String
-        Dim intero As Integer
+        Dim res As Integer
         Dim I As Integer
 
         Try
@@ -1105,9 +1105,9 @@ Public Class frmDebug
 
             If getUsbCsrUutModule(Portname) Then
                 If testEngineUsbConnect(Portname, myTestEngineHandle) Then
-                    intero = TestEngine.psReadUsrValue(myTestEngineHandle, 2, KeyVal.Count, len, KeyVal)
+                    res = TestEngine.psReadUsrValue(myTestEngineHandle, 2, KeyVal.Count, len, KeyVal)
 
-                    If intero <> 1 Then
+                    If res <> 1 Then
                         TestEngine.closeTestEngine(myTestEngineHandle)
                     End If
 
@@ -1139,7 +1139,7 @@ Public Class frmDebug
         Dim len As UInt32
         Dim Portname As String = ""
         Dim TextInfo As String
-        Dim intero As Integer
+        Dim res As Integer
         Dim I As Integer
 
         Try
@@ -1147,9 +1147,9 @@ Public Class frmDebug
 
             If getUsbCsrUutModule(Portname) Then
                 If testEngineUsbConnect(Portname, myTestEngineHandle) Then
-                    intero = TestEngine.psReadUsrValue(myTestEngineHandle, 2, KeyVal.Count, len, KeyVal)
+                    res = TestEngine.psReadUsrValue(myTestEngineHandle, 2, KeyVal.Count, len, KeyVal)
 
-                    If intero = 1 Then
+                    If res = 1 Then
                         TextInfo = ""
                         For I = 0 To len - 1
                             TextInfo = TextInfo & KeyVal(I).ToString("X4") & " "
@@ -1210,7 +1210,7 @@ Public Class frmDebug
         Dim TextInfo As String
         Dim TextRead As String
         Dim I As Integer
-        Dim intero As Integer
+        Dim res As Integer
 
         Try
             addLog("Connessione...", False, MyLogClass.logType.DEBUG)
@@ -1218,9 +1218,9 @@ Public Class frmDebug
             If getUsbCsrUutModule(Portname) Then
                 If testEngineUsbConnect(Portname, myTestEngineHandle) Then
 
-                    intero = TestEngine.psReadUsrValue(myTestEngineHandle, 1, KeyVal.Count, len, KeyVal)
+                    res = TestEngine.psReadUsrValue(myTestEngineHandle, 1, KeyVal.Count, len, KeyVal)
 
-                    If intero <> 1 Then
+                    If res <> 1 Then
                         TestEngine.closeTestEngine(myTestEngineHandle)
                     End If
 
@@ -1438,11 +1438,11 @@ Public Class frmDebug
     Private Sub ReadDualMikeVersion(ByRef sVerFW As String, ByRef sVerHW As String, ByRef posMod As Byte)
         Dim KeyVal(32) As UInt16
         Dim len As UInt32
-        Dim intero As Integer
+        Dim res As Integer
 
-        intero = TestEngine.psReadUsrValue(myTestEngineHandle, 9, KeyVal.Count, len, KeyVal)
+        res = TestEngine.psReadUsrValue(myTestEngineHandle, 9, KeyVal.Count, len, KeyVal)
 
-        If Not intero = 1 Then
+        If Not res = 1 Then
             TestEngine.closeTestEngine(myTestEngineHandle)
         End If
 
@@ -1471,11 +1471,11 @@ Public Class frmDebug
     Private Function ReadDualMikeModel(PosModel As Byte) As String
         Dim KeyVal(24) As UInt16
         Dim len As UInt32
-        Dim intero As Integer
+        Dim res As Integer
 
         Try
-            intero = TestEngine.psReadUsrValue(myTestEngineHandle, 2, KeyVal.Count, len, KeyVal)
-            If Not intero = 1 Then
+            res = TestEngine.psReadUsrValue(myTestEngineHandle, 2, KeyVal.Count, len, KeyVal)
+            If Not res = 1 Then
                 TestEngine.closeTestEngine(myTestEngineHandle)
             End If
             ReadDualMikeModel = ""
