@@ -473,7 +473,7 @@ Public Class frmDebug
             retryDownload -= 1
 
             If retryDownload = 0 Then
-                Label1.Text = Language.getLangStr(currentLanguage, 6)
+                Label1.Text = Language.getLangStr(currentLanguage, LanguageString_t.PrepareDownload)
                 Dim sw As Stopwatch = New Stopwatch()
                 sw.Start()
                 Do While sw.ElapsedMilliseconds < 10000
@@ -538,9 +538,9 @@ Public Class frmDebug
 
                         If (textFile.Contains("Wait for device")) Then
                             If (textFile.Contains("NOT Found")) Then
-                                Label1.Text = Language.getLangStr(currentLanguage, 1)
+                                Label1.Text = Language.getLangStr(currentLanguage, LanguageString_t.DeviceNotFound)
                             ElseIf (textFile.Contains("Found")) Then
-                                Label1.Text = Language.getLangStr(currentLanguage, 6)
+                                Label1.Text = Language.getLangStr(currentLanguage, LanguageString_t.PrepareDownload)
                             End If
                         End If
                     Else
@@ -563,7 +563,7 @@ Public Class frmDebug
                             Next
 
                             If currentProgressValue < 98 Then
-                                Label1.Text = Language.getLangStr(currentLanguage, 12) & vbCrLf & currentProgressValue.ToString & "%"
+                                Label1.Text = Language.getLangStr(currentLanguage, LanguageString_t.DownloadActive) & vbCrLf & currentProgressValue.ToString & "%"
                             Else
                                 Static p As Integer = 0
                                 Dim dots As String = ""
@@ -577,7 +577,7 @@ Public Class frmDebug
                                 p += 1
                                 If p = 5 Then p = 0
 
-                                Label1.Text = Language.getLangStr(currentLanguage, 25) & dots
+                                Label1.Text = Language.getLangStr(currentLanguage, LanguageString_t._98PERCENTO) & dots
 
                             End If
 
@@ -607,15 +607,15 @@ Public Class frmDebug
             ElseIf ExitCode = -2 Then
                 flagUseShortPath = True
             ElseIf ExitCode = -8 Then
-                Label1.Text = Language.getLangStr(currentLanguage, 24)
+                Label1.Text = Language.getLangStr(currentLanguage, LanguageString_t.TempFileMissing)
                 Application.DoEvents()
                 Threading.Thread.Sleep(5000)
                 updateOK = True 'in tal caso bisogna accettare questa versione per forza
             Else
-                Label1.Text = Language.getLangStr(currentLanguage, 8)
+                Label1.Text = Language.getLangStr(currentLanguage, LanguageString_t.TrasnferError)
                 Application.DoEvents()
                 Threading.Thread.Sleep(5000)
-                Label1.Text = Language.getLangStr(currentLanguage, 6)
+                Label1.Text = Language.getLangStr(currentLanguage, LanguageString_t.PrepareDownload)
                 Application.DoEvents()
                 Threading.Thread.Sleep(5000)
             End If
@@ -1273,13 +1273,13 @@ Public Class frmDebug
     End Sub
 
     Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
-        Label1.Text = Language.getLangStr(currentLanguage, 14)
+        Label1.Text = Language.getLangStr(currentLanguage, LanguageString_t.Rebooting)
         testEngineColdReset()
         testEngineDisconnect()
         Dim timeCount As Integer = 5
         Do
             System.Threading.Thread.Sleep(1000)
-            Label1.Text = (Language.getLangStr(currentLanguage, 14) & timeCount.ToString) & Language.getLangStr(currentLanguage, 15)
+            Label1.Text = (Language.getLangStr(currentLanguage, LanguageString_t.Rebooting) & timeCount.ToString) & Language.getLangStr(currentLanguage, LanguageString_t.Sec)
             Application.DoEvents()
             timeCount -= 1
         Loop Until timeCount < 1
@@ -1324,7 +1324,7 @@ Public Class frmDebug
         Try
             Dim client As New System.Net.WebClient
             Dim encDataString As String
-            encDataString = client.DownloadString("http://webservices.vendor.example:50303/webservices/dualmike/dualmikeupdater.php?version=" & versione)
+            encDataString = client.DownloadString(BASE_URL_UPDATER & "dualmikeupdater.php?version=" & versione)
             Return encDataString
         Catch ex As Exception
             Return ""
@@ -1335,7 +1335,7 @@ Public Class frmDebug
         Try
             Dim webClient As New System.Net.WebClient
 
-            webClient.DownloadFile("http://webservices.vendor.example:50303/webservices/dualmike/" & sFile, tempDir & "\" & sFile)
+            webClient.DownloadFile(BASE_URL_UPDATER & sFile, tempDir & "\" & sFile)
             Return True
 
         Catch ex As Exception
@@ -1373,12 +1373,12 @@ Public Class frmDebug
         End If
 
         myLog = New MyLogClass(logFullPath, True)
-        myLog.Write("Update started [DualUpdater 1.35]", MyLogClass.logType.INFO, True)
-        Label1.Text = Language.getLangStr(currentLanguage, 14)
+        myLog.Write("Update started [" & PROGNAME & " " & VERSIONE & "]", MyLogClass.logType.INFO, True)
+        Label1.Text = Language.getLangStr(currentLanguage, LanguageString_t.Rebooting)
         Dim timeCount As Integer = 5
         Do
             System.Threading.Thread.Sleep(1000)
-            Label1.Text = (Language.getLangStr(currentLanguage, 14) & timeCount.ToString) & Language.getLangStr(currentLanguage, 15)
+            Label1.Text = (Language.getLangStr(currentLanguage, LanguageString_t.Rebooting) & timeCount.ToString) & Language.getLangStr(currentLanguage, LanguageString_t.Sec)
             Application.DoEvents()
             timeCount -= 1
         Loop Until timeCount < 1

@@ -9,9 +9,8 @@ Public Class frmInfo
     End Sub
 
     Private Sub frmInfo_Load(sender As Object, e As EventArgs) Handles Me.Load
-        ' Overwrites the designer's "Versione: 1.0" placeholder; only the word is translated, the
-        ' number is fixed here.
-        lblVersione.Text = getLangStr(Lingua, LanguageString_t.versione) & ": 1.35"
+        ' Overwrites the designer's "Versione: 1.0" placeholder; only the word is translated.
+        lblVersione.Text = getLangStr(Lingua, LanguageString_t.versione) & ": " & VERSIONE
     End Sub
 
     Private Sub frmInfo_Closing(sender As Object, e As ComponentModel.CancelEventArgs) Handles Me.Closing
