@@ -57,9 +57,6 @@ Public Class frmDebug
 
     Private Sub frmDebug_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim filePath As String
-        Dim iniFile As New FileIni(appPath & "\setup.ini")
-        Dim setDefaultValue As Boolean = False
-        Dim defaultValue As String = ""
         ExitProgram = False
         btType = BtType_t.DualMike
         If (My.Computer.FileSystem.FileExists(appPath & "\Setup.ini") = False) Then
@@ -633,8 +630,6 @@ Public Class frmDebug
         End If
     End Function
     Private Sub gpTimer_Tick() Handles gpTimer.Tick
-        Dim btTypeText As String = "1"
-
         Dim retValue As frmDebug.checkDfuFileReturnCode
         Dim newFlashDfuFilePath As String = ""
         Dim newFlashDfuFileDate As Date
@@ -1070,7 +1065,7 @@ Public Class frmDebug
                     For I = 0 To len - 1
                         TextInfo = TextInfo & KeyVal(I).ToString("X4") & " "
                     Next
-                    lblVerFW.Text = "Ver FW: " & CType(KeyVal(3), UInteger)
+                    lblVerFW.Text = "Ver FW: " & KeyVal(3)
                     If 2 = KeyVal(5) Or 0 = KeyVal(5) Then
                         lblVerHW.Text = "Ver HW: 1.0"
                     ElseIf 6 = KeyVal(5) Then
@@ -1454,7 +1449,7 @@ Public Class frmDebug
             posMod = 2
         End If
 
-        sVerFW = "Ver FW: " & Mid(CType(KeyVal(3), UInteger), 1, 1) & "." & Mid(CType(KeyVal(3), UInteger), 2, 1) & "." & Mid(CType(KeyVal(3), UInteger), 3, 1)
+        sVerFW = "Ver FW: " & Mid(KeyVal(3), 1, 1) & "." & Mid(KeyVal(3), 2, 1) & "." & Mid(KeyVal(3), 3, 1)
 
 
         If 2 = KeyVal(5) Or 0 = KeyVal(5) Then
@@ -1579,9 +1574,9 @@ Public Class frmDebug
         Try
             addLog("Connessione..." & vbCrLf, False, MyLogClass.logType.DEBUG)
 
-            PSKey_lap = CUInt(10000)
-            PSKey_nap = CUInt(&H547A)
-            PSKey_uap = CUInt(82)
+            PSKey_lap = 10000
+            PSKey_nap = &H547A
+            PSKey_uap = 82
             Do
                 If getUsbCsrUutModule(portName) Then
                     If testEngineUsbConnect(portName, myTestEngineHandle) Then
