@@ -154,26 +154,26 @@ Public Class SlideEQ
         If e.Button = Windows.Forms.MouseButtons.Left Then
             lblInfo.Visible = True
             Dim Posizione As Integer
-            Dim dValore As Integer
-            dValore = e.X
-            If dValore < 0 Then
-                dValore = (10 - 2)
+            Dim x As Integer
+            x = e.X
+            If x < 0 Then
+                x = (10 - 2)
             End If
-            If dValore > 150 Then
-                dValore = 150
+            If x > 150 Then
+                x = 150
             End If
             ' Int takes the floor of the pixel position over 8.5. For example x = 80 gives 9.41,
             ' so 9, which is 0dB, and x = 136 gives 16, which is +14dB. Index n from the left maps
             ' to the gain -18 + 2n dB.
-            Posizione = Math.Min(16, Math.Max(1, Int(dValore / Passo)))
+            Posizione = Math.Min(16, Math.Max(1, Int(x / Passo)))
             ' The knob first follows the pointer freely. The cases below that set Cerchio.Location
             ' again must stay after this line, or the snap to the ends and the centre would be
             ' overwritten.
-            Cerchio.Location = New Point(dValore, PosY_Cerchio)
-            lblInfo.Location = New Point(dValore, 0)
-            LineaPiena.Width = dValore
+            Cerchio.Location = New Point(x, PosY_Cerchio)
+            lblInfo.Location = New Point(x, 0)
+            LineaPiena.Width = x
             ' Debug.Print is compiled only into debug builds.
-            Debug.Print(dValore & " " & Posizione)
+            Debug.Print(x & " " & Posizione)
             Select Case Posizione
                 Case 1
                     lblInfo.Text = "-16dB"
@@ -257,19 +257,19 @@ Public Class SlideEQ
         If e.Button = Windows.Forms.MouseButtons.Left Then
             lblInfo.Visible = True
             Dim Posizione As Integer
-            Dim dValore As Integer
-            dValore = e.X
-            If dValore < 0 Then
-                dValore = (10 - 2)
+            Dim x As Integer
+            x = e.X
+            If x < 0 Then
+                x = (10 - 2)
             End If
-            If dValore > 150 Then
-                dValore = 150
+            If x > 150 Then
+                x = 150
             End If
-            Posizione = Math.Min(16, Math.Max(1, Int(dValore / Passo)))
-            Cerchio.Location = New Point(dValore, PosY_Cerchio)
-            lblInfo.Location = New Point(dValore, 0)
-            Debug.Print(dValore & " " & Posizione)
-            LineaPiena.Width = dValore
+            Posizione = Math.Min(16, Math.Max(1, Int(x / Passo)))
+            Cerchio.Location = New Point(x, PosY_Cerchio)
+            lblInfo.Location = New Point(x, 0)
+            Debug.Print(x & " " & Posizione)
+            LineaPiena.Width = x
             Select Case Posizione
                 Case 1
                     lblInfo.Text = "-16dB"
