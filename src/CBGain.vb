@@ -40,20 +40,20 @@ Public Class CBGain
         If e.Button = Windows.Forms.MouseButtons.Left Then
             lblInfo.Visible = True
             Dim x As Integer
-            Dim y As Integer
+            Dim v As Integer
             x = e.X
             ' Clamping keeps the knob and the filled bar on the track and the value within 1..15.
             If x < 10 Then x = 10
             If x > 100 Then x = 100
             ' Maps the clamped x range 10..100 to 1..15; for example x = 50 gives Int(7.58) = 7.
             ' Valore keeps this value, and the labels show it minus one, so 0..14.
-            y = Int(x / Passo)
+            v = Int(x / Passo)
             Cerchio.Location = New Point(x, 15)
             lblInfo.Location = New Point(x, 0)
-            Valore = y
+            Valore = v
             LineaPiena.Width = x
-            lblInfo.Text = y - 1
-            lblValore.Text = y - 1
+            lblInfo.Text = v - 1
+            lblValore.Text = v - 1
         End If
     End Sub
 
@@ -64,17 +64,17 @@ Public Class CBGain
         If e.Button = Windows.Forms.MouseButtons.Left Then
             lblInfo.Visible = True
             Dim x As Integer
-            Dim y As Integer
+            Dim v As Integer
             x = e.X
             If x < 10 Then x = 10
             If x > 100 Then x = 100
-            y = Int(x / Passo)
+            v = Int(x / Passo)
             Cerchio.Location = New Point(x, 15)
             lblInfo.Location = New Point(x, 0)
-            Valore = y
+            Valore = v
             LineaPiena.Width = x
-            lblInfo.Text = y - 1
-            lblValore.Text = y - 1
+            lblInfo.Text = v - 1
+            lblValore.Text = v - 1
         End If
     End Sub
 

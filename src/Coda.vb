@@ -45,39 +45,39 @@ Public Class Coda
     Private Sub ShapeContainer1_MouseMove(sender As Object, e As MouseEventArgs) Handles ShapeContainer1.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Dim X As Integer = e.X
-            Dim Y As Integer
+            Dim V As Integer
             lblInfo.Visible = True
             ' Keeps the knob and filled bar within the track.
             If X < 10 Then X = 10
             If X > 100 Then X = 100
-            ' X is clamped to 10..100, so Y runs 1..16; for example, X = 50 gives 50 / 6.25 = 8.
-            Y = Int(X / Passo)
+            ' X is clamped to 10..100, so V runs 1..16; for example, X = 50 gives 50 / 6.25 = 8.
+            V = Int(X / Passo)
             Cerchio.Location = New Point(X, 15)
             lblInfo.Location = New Point(X, 0)
-            Valore = Y
+            Valore = V
             LineaPiena.Width = X
 
-            ' The shown number is Y - 1, so it runs 0..15 while Valore keeps Y.
-            lblInfo.Text = Y - 1
-            lblValore.Text = Y - 1
+            ' The shown number is V - 1, so it runs 0..15 while Valore keeps V.
+            lblInfo.Text = V - 1
+            lblValore.Text = V - 1
         End If
     End Sub
 
     Private Sub ShapeContainer1_MouseClick(sender As Object, e As MouseEventArgs) Handles ShapeContainer1.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Dim X As Integer = e.X
-            Dim Y As Integer
+            Dim V As Integer
             lblInfo.Visible = True
             If X < 10 Then X = 10
             If X > 100 Then X = 100
-            Y = Int(X / Passo)
+            V = Int(X / Passo)
             Cerchio.Location = New Point(X, 15)
             lblInfo.Location = New Point(X, 0)
-            Valore = Y
+            Valore = V
             LineaPiena.Width = X
 
-            lblInfo.Text = Y - 1
-            lblValore.Text = Y - 1
+            lblInfo.Text = V - 1
+            lblValore.Text = V - 1
         End If
     End Sub
 
